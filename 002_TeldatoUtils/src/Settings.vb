@@ -1071,7 +1071,7 @@ Partial Public Class Settings
             Dim ms As New IO.MemoryStream
             Dim z As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(ms)
 
-            For Each layout In Layouts
+            For Each layout As KeyValuePair(Of String, Byte()) In Layouts
                 ' Every key becomes an entry named key & ".xml".
                 z.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry(layout.Key & ".xml"))
                 z.Write(layout.Value, 0, layout.Value.Length)
