@@ -144,7 +144,7 @@ Public Class CustomPropertyDescriptor
         For Each item In SourcePropertyDescriptor.GetChildProperties
             ' Each writable value-type child property becomes a child element named after it.
             If item.PropertyType.IsValueType And Not item.IsReadOnly Then
-                o = item.GetValue(source_Renamed)
+                o = item.GetValue(SourcePropertyDescriptor.GetValue(source_Renamed))
                 s = item.Converter.ConvertToInvariantString(o)
                 node2 = docXML.CreateElement(item.Name)
                 node2.AppendChild(docXML.CreateTextNode(s))
@@ -181,7 +181,7 @@ Public Class CustomPropertyDescriptor
         Dim o As Object
         For Each item In SourcePropertyDescriptor.GetChildProperties
             If item.PropertyType.IsValueType And Not item.IsReadOnly Then
-                o = item.GetValue(source_Renamed)
+                o = item.GetValue(SourcePropertyDescriptor.GetValue(source_Renamed))
                 s = item.Converter.ConvertToInvariantString(o)
                 element2 = New XElement(item.Name)
                 element2.SetValue(s)
@@ -215,6 +215,10 @@ Public Class CustomPropertyDescriptor
         Dim tmpValue As String
         Dim item As PropertyDescriptor
         Dim tmpObj As Object
+        ' Child properties belong to the property's value, which is written back afterwards. A
+        ' structure is held as ValueType: passed on as Object, Visual Basic would copy it first.
+        Dim owner As Object = SourcePropertyDescriptor.GetValue(source_Renamed)
+        Dim structureOwner As ValueType = TryCast(owner, ValueType)
         For Each element2 In rootElement.Elements
             tmpString = element2.Name.LocalName
             tmpValue = element2.Value
@@ -223,10 +227,11 @@ Public Class CustomPropertyDescriptor
                 ' matching writable value-type child property are skipped.
                 If item.Name = tmpString AndAlso item.PropertyType.IsValueType AndAlso Not item.IsReadOnly Then
                     tmpObj = item.Converter.ConvertFromInvariantString(tmpValue)
-                    item.SetValue(source_Renamed, tmpObj)
+                    If structureOwner IsNot Nothing Then item.SetValue(structureOwner, tmpObj) Else item.SetValue(owner, tmpObj)
                 End If
             Next
         Next
+        SourcePropertyDescriptor.SetValue(source_Renamed, If(structureOwner, owner))
 
     End Sub
 
