@@ -35,6 +35,7 @@ Namespace DevExpress.XtraVerticalGrid
 
     Public Class PropertyGridControl
         Inherits PropertyGrid
+        Implements ISupportInitialize
         Private _source As Object
         Public ReadOnly Property OptionsBehavior As New PGridOptionsBehavior
         Public ReadOnly Property OptionsView As New PGridOptionsView
@@ -50,6 +51,12 @@ Namespace DevExpress.XtraVerticalGrid
                 MyBase.SelectedObject = If(value Is Nothing, Nothing, New DescribedObject(Me, value))
             End Set
         End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Private Function DescribeProperties(source As Object, attributes As Attribute()) As PropertyDescriptorCollection
             Dim e As New CustomPropertyDescriptorsEventArgs(source, TypeDescriptor.GetProperties(source, attributes))
