@@ -422,7 +422,6 @@ Namespace DevExpress.XtraEditors
 
     Public Class TileItem
         Public Property Name As String
-        Public Property Text As String
         Public Property IsLarge As Boolean
         Public Property Tag As Object
     End Class

@@ -2,7 +2,7 @@ Imports Teldato.Utils
 
 Public Class MiscTests
 
-#Disable Warning BC40000
+#Disable Warning BC40000, BC40008
     <Fact>
     Public Sub SqlHelpersConvertDatesAndDbNull()
         Assert.Equal("x  CONVERT(DATETIME, 'd', 102) y", SQL.SqlStringConverter1("x #d# y"))
@@ -11,7 +11,7 @@ Public Class MiscTests
         Assert.Null(SQL.DBNullToNothing(DBNull.Value))
         Assert.Equal(3, SQL.DBNullToNothing(3))
     End Sub
-#Enable Warning BC40000
+#Enable Warning BC40000, BC40008
 
     <Fact>
     Public Sub HighQualityResizerShrinksKeepingTheAspect()
