@@ -61,10 +61,14 @@ Namespace DevExpress.XtraGrid.Columns
 
         Public Sub AddRange(columns As GridColumn())
             For Each column In columns
-                column.View = _view
                 Add(column)
             Next
             _view.RefreshGrid()
+        End Sub
+
+        Protected Overrides Sub InsertItem(index As Integer, column As GridColumn)
+            column.View = _view
+            MyBase.InsertItem(index, column)
         End Sub
     End Class
 
@@ -226,11 +230,12 @@ Namespace DevExpress.XtraGrid
             Next
             Dim gridView = TryCast(view, Global.DevExpress.XtraGrid.Views.Grid.GridView)
             If gridView IsNot Nothing Then AllowUserToAddRows = gridView.OptionsView.NewItemRowPosition <> Global.DevExpress.XtraGrid.Views.Grid.NewItemRowPosition.None
+            Dim list = TryCast(ListBindingHelper.GetList(DataSource, DataMember), IBindingList)
+            Dim canSort = DataSource IsNot Nothing AndAlso list IsNot Nothing AndAlso list.SupportsSorting
             For Each sorting In view.SortInfo.Where(Function(s) s.Column.Visible AndAlso s.SortOrder <> ColumnSortOrder.None)
                 Dim shown = Columns(sorting.Column.Name)
-                Dim list = TryCast(ListBindingHelper.GetList(DataSource, DataMember), IBindingList)
                 Dim direction = If(sorting.SortOrder = ColumnSortOrder.Ascending, ListSortDirection.Ascending, ListSortDirection.Descending)
-                If list IsNot Nothing AndAlso list.SupportsSorting AndAlso DataSource IsNot Nothing Then Sort(shown, direction)
+                If canSort Then Sort(shown, direction)
                 shown.HeaderCell.SortGlyphDirection = If(direction = ListSortDirection.Ascending, SortOrder.Ascending, SortOrder.Descending)
             Next
         End Sub
