@@ -205,7 +205,7 @@ Public Class CustomPropertyDescriptor
 
         Dim obj As Object
         If Not rootElement.Value Is Nothing Then
-            obj = SourcePropertyDescriptor.Converter.ConvertFromInvariantString(rootElement.Value)
+            obj = SourcePropertyDescriptor.Converter.ConvertFromInvariantString(String.Concat(rootElement.Nodes.OfType(Of XText).Select(Function(t) t.Value)))
             SourcePropertyDescriptor.SetValue(source_Renamed, obj)
         End If
 

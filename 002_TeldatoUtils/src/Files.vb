@@ -63,7 +63,8 @@ Public Class Files
         If String.IsNullOrWhiteSpace(FileName) Then Return FileName
         Dim outname As String = FileName
 
-        For Each c As Char In Path.GetInvalidFileNameChars
+        ' The characters Windows forbids are replaced as well as the platform's own.
+        For Each c As Char In Path.GetInvalidFileNameChars.Union("""<>|:*?\/" & New String(Enumerable.Range(0, 32).Select(Function(i) ChrW(i)).ToArray))
             If outname.Contains(c) Then outname = outname.Replace(c, "_")
         Next
 
@@ -76,7 +77,7 @@ Public Class Files
     ''' </summary>
     Public Shared Function GetNotUsedFileName(FileName As String) As String
         If File.Exists(FileName) Then
-            Dim fileStringFormat As String = FileName.Remove(FileName.Length - Path.GetExtension(FileName).Length) & " ({0})" & Path.GetExtension(FileName)
+            Dim fileStringFormat As String = FileName.Substring(0, FileName.Length - Path.GetExtension(FileName).Length) & " ({0})" & Path.GetExtension(FileName)
             Dim OutString As String
             Dim counter As Long = 1
             OutString = String.Format(fileStringFormat, counter)

@@ -34,7 +34,7 @@ Public Class Text
                 LineLen += sequence.Length + 1
             Else
                 NewText &= vbNewLine & sequence
-                LineLen = sequence.Length
+                LineLen = sequence.Length + 1
             End If
         Next
 

@@ -96,8 +96,13 @@ Namespace DevExpress.XtraRichEdit.API.Native
 
         Public Sub InsertText(position As DocumentPosition, text As String)
             Dim index = SplitAt(position.Offset)
-            Dim format = If(index > 0, _runs(index - 1), If(index < _runs.Count, _runs(index), New TextRun("", DefaultFontName, DefaultFontSize)))
-            _runs.Insert(index, New TextRun(text, format.FontName, format.FontSize))
+            If index < _runs.Count AndAlso _runs(index).Text.Length = 0 Then
+                ' An empty run holds the format set on an empty range; the text takes it.
+                _runs(index).Text = text
+            Else
+                Dim format = If(index > 0, _runs(index - 1), If(index < _runs.Count, _runs(index), New TextRun("", DefaultFontName, DefaultFontSize)))
+                _runs.Insert(index, New TextRun(text, format.FontName, format.FontSize))
+            End If
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
 
@@ -113,6 +118,11 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public Sub EndUpdateCharacters(properties As CharacterProperties)
             Dim first = SplitAt(properties.Range.Start.Offset)
             Dim last = SplitAt(properties.Range.End.Offset)
+            If first = last Then
+                ' An empty range keeps its format in an empty run for the text inserted there.
+                _runs.Insert(first, New TextRun("", DefaultFontName, DefaultFontSize))
+                last += 1
+            End If
             For i = first To last - 1
                 If properties.FontName IsNot Nothing Then _runs(i).FontName = properties.FontName
                 If properties.FontSize.HasValue Then _runs(i).FontSize = properties.FontSize.Value

@@ -25,7 +25,7 @@ Public Class CustomPropertyDescriptorTests
 
     <Fact>
     Public Sub WriteXmlAndReadXmlRoundTripValuesAndChildValues()
-        Dim source As New Machine With {.Speed = 7, .Origin = New Point(3, 4)}
+        Dim source As New Machine With {.Speed = 7, .Origin = New Point(-7, 13)}
         Dim speed As New CustomPropertyDescriptor(source, "Speed", "Speed")
         Dim origin As New CustomPropertyDescriptor(source, "Origin", "Origin")
         Dim label As New CustomPropertyDescriptor(source, "Label", "Label")
@@ -34,7 +34,7 @@ Public Class CustomPropertyDescriptorTests
         Dim root As XmlNode = doc.AppendChild(doc.CreateElement("Settings"))
         speed.WriteXml(doc, root)
         origin.WriteXml(doc, root)
-        Assert.Equal("<Settings><Speed>7</Speed><Origin>3, 4<X>3</X><Y>4</Y></Origin></Settings>", doc.OuterXml)
+        Assert.Equal("<Settings><Speed>7</Speed><Origin>-7, 13<X>-7</X><Y>13</Y></Origin></Settings>", doc.OuterXml)
 
         Dim element As New XElement("Settings")
         speed.WriteXml(element)
@@ -48,6 +48,11 @@ Public Class CustomPropertyDescriptorTests
         Call New CustomPropertyDescriptor(target, "Origin", "Origin").ReadXML(read)
         Assert.Equal(11, target.Speed)
         Assert.Equal(New Point(8, 9), target.Origin)
+
+        ' Only the element's own text is the value, not its children's text joined to it.
+        Dim copy As New Machine
+        Call New CustomPropertyDescriptor(copy, "Origin", "Origin").ReadXML(element)
+        Assert.Equal(New Point(-7, 13), copy.Origin)
     End Sub
 
 End Class

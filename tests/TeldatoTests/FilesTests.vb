@@ -5,7 +5,8 @@ Public Class FilesTests
 
     <Fact>
     Public Sub GetValidFileNameReplacesInvalidCharacters()
-        Assert.Equal("a_b.txt", Files.GetValidFileName("a/b.txt"))
+        Assert.Equal("a_b_c.txt", Files.GetValidFileName("a/b:c.txt"))
+        Assert.Equal("a_b_c_d_e_f_g_h_.txt", Files.GetValidFileName("a\b<c>d|e*f?g""h" & vbTab & ".txt"))
         Assert.Equal(" ", Files.GetValidFileName(" "))
     End Sub
 
@@ -19,6 +20,12 @@ Public Class FilesTests
         File.WriteAllText(first, "")
         Assert.EndsWith("report (2).pdf", Files.GetNotUsedFileName(report))
         Assert.Equal({report, first}, Files.GetMultipleFileNames(report).OrderBy(Function(f) f.Length))
+
+        Dim notes = Path.Combine(Path.GetDirectoryName(report), "notes")
+        File.WriteAllText(notes, "")
+        Assert.Equal(notes & " (1)", Files.GetNotUsedFileName(notes))
+        File.WriteAllText(notes & " (1)", "")
+        Assert.Equal(notes & " (2)", Files.GetNotUsedFileName(notes))
     End Sub
 
     <Fact>

@@ -31,6 +31,15 @@ Public Class RtfTests
         Dim rtf = Teldato.Utils.Text.TextToRTF("x")
         Assert.Contains("{\f0\fnil\fcharset0 Tahoma;}", rtf)
         Assert.Contains("\f0\fs18 x", rtf)
+
+        ' A new empty control gets the font too, and the text inserted next takes it.
+        Using editor As New DevExpress.XtraRichEdit.RichEditControl
+            AddHandler editor.EmptyDocumentCreated, AddressOf Teldato.Utils.Text.EmptyDocumentCreated
+            editor.Document.Text = ""
+            editor.Document.InsertText(editor.Document.Range.End, "Hallo")
+            Assert.Contains("Tahoma", editor.Document.RtfText)
+            Assert.Contains("\fs18 Hallo", editor.Document.RtfText)
+        End Using
     End Sub
 
     <Fact>

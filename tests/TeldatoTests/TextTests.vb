@@ -13,6 +13,8 @@ Public Class TextTests
     Public Sub WordWrapBreaksBeforeTheWordThatOverflows()
         Assert.Equal(" aa bb" & vbNewLine & "cc", Text.WordWrap("aa bb cc", 5))
         Assert.Equal(" a" & vbNewLine & "toolongword", Text.WordWrap("a toolongword", 5))
+        ' A line after a break counts its separator too.
+        Assert.Equal(" Sehr geehrte" & vbNewLine & "Frau" & vbNewLine & "Schröder", Text.WordWrap("Sehr geehrte Frau Schröder", 12))
     End Sub
 
     <Fact>
