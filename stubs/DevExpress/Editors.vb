@@ -3,6 +3,7 @@
 ' A Properties object holds what a designer sets and passes on to its control what shows.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
+Imports System.Text.RegularExpressions
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraEditors.Repository
@@ -58,6 +59,13 @@ Namespace DevExpress.XtraEditors.Mask
         Public Property EditMask As String
         Public Property MaskType As MaskType
         Public Property UseMaskAsDisplayFormat As Boolean
+
+        ''' <summary>Numeric takes digits, one decimal separator of the current culture and a leading minus.</summary>
+        Friend Function Accepts(text As String) As Boolean
+            If MaskType <> MaskType.Numeric Then Return True
+            Dim separator = Regex.Escape(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+            Return Regex.IsMatch(text, "^-?[0-9]*(" & separator & "[0-9]*)?$")
+        End Function
     End Class
 End Namespace
 
@@ -272,6 +280,13 @@ Namespace DevExpress.XtraEditors
 
         Public Sub New()
             Properties.OwnerEdit = Me
+        End Sub
+
+        ''' <summary>A typed character that would break the mask is refused.</summary>
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            If Char.IsControl(e.KeyChar) Then Return
+            e.Handled = e.Handled OrElse Not Properties.Mask.Accepts(Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, e.KeyChar))
         End Sub
 
         Public Property EditValue As Object

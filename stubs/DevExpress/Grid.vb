@@ -1,7 +1,7 @@
 ' Stand-in for the DevExpress UI library, which no package registry serves: the grid, built on
 ' WinForms' DataGridView, with only the members that the project's files use. It shows the visible
-' columns of its main view over its data source, and its views save and restore their columns
-' and sort as XML.
+' columns of its main view over its data source and takes the rows typed into it; its views save
+' and restore their columns and sort as XML.
 Imports System.ComponentModel
 Imports System.Xml.Linq
 Imports DevExpress.Data
@@ -190,15 +190,26 @@ Namespace DevExpress.XtraGrid.Views.Layout
 End Namespace
 
 Namespace DevExpress.XtraGrid
+    ''' <summary>
+    ''' Shows the rows of its data source itself, sorted as the main view says; the DataGridView
+    ''' is not bound to it, because Mono's bound new row fails. A value typed into a cell is
+    ''' converted to its property's type, kept within a spin editor's limits and written to the
+    ''' row's object; a row typed into the new row is added to the data source.
+    ''' </summary>
     Public Class GridControl
         Inherits DataGridView
         Private _mainView As BaseView
+        Private _dataSource As Object
+        Private _list As IBindingList
+        Private _writing As Boolean
+        Private _changedItem As Object
         Public ReadOnly Property ViewCollection As New List(Of BaseView)
         Public ReadOnly Property RepositoryItems As New List(Of RepositoryItem)
         Public Property UseEmbeddedNavigator As Boolean
 
         Public Sub New()
             AutoGenerateColumns = False
+            AllowUserToDeleteRows = False
         End Sub
 
         Public Property MainView As BaseView
@@ -207,6 +218,19 @@ Namespace DevExpress.XtraGrid
             End Get
             Set(value As BaseView)
                 _mainView = value
+                ShowMainView()
+            End Set
+        End Property
+
+        Public Shadows Property DataSource As Object
+            Get
+                Return _dataSource
+            End Get
+            Set(value As Object)
+                If _list IsNot Nothing Then RemoveHandler _list.ListChanged, AddressOf OnListChanged
+                _dataSource = value
+                _list = TryCast(ListBindingHelper.GetList(value, DataMember), IBindingList)
+                If _list IsNot Nothing Then AddHandler _list.ListChanged, AddressOf OnListChanged
                 ShowMainView()
             End Set
         End Property
@@ -226,18 +250,124 @@ Namespace DevExpress.XtraGrid
             For Each column In view.Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex)
                 Columns.Add(New DataGridViewTextBoxColumn With {.Name = column.Name, .DataPropertyName = column.FieldName,
                     .HeaderText = If(String.IsNullOrEmpty(column.Caption), column.FieldName, column.Caption), .Width = column.Width,
-                    .SortMode = DataGridViewColumnSortMode.Programmatic})
+                    .SortMode = DataGridViewColumnSortMode.Programmatic, .Tag = column})
             Next
             Dim gridView = TryCast(view, Global.DevExpress.XtraGrid.Views.Grid.GridView)
             If gridView IsNot Nothing Then AllowUserToAddRows = gridView.OptionsView.NewItemRowPosition <> Global.DevExpress.XtraGrid.Views.Grid.NewItemRowPosition.None
-            Dim list = TryCast(ListBindingHelper.GetList(DataSource, DataMember), IBindingList)
-            Dim canSort = DataSource IsNot Nothing AndAlso list IsNot Nothing AndAlso list.SupportsSorting
             For Each sorting In view.SortInfo.Where(Function(s) s.Column.Visible AndAlso s.SortOrder <> ColumnSortOrder.None)
-                Dim shown = Columns(sorting.Column.Name)
-                Dim direction = If(sorting.SortOrder = ColumnSortOrder.Ascending, ListSortDirection.Ascending, ListSortDirection.Descending)
-                If canSort Then Sort(shown, direction)
-                shown.HeaderCell.SortGlyphDirection = If(direction = ListSortDirection.Ascending, SortOrder.Ascending, SortOrder.Descending)
+                Columns(sorting.Column.Name).HeaderCell.SortGlyphDirection = If(sorting.SortOrder = ColumnSortOrder.Ascending, SortOrder.Ascending, SortOrder.Descending)
             Next
+            ShowRows()
+        End Sub
+
+        Private Function ItemProperty(fieldName As String) As PropertyDescriptor
+            Return If(_list Is Nothing OrElse fieldName Is Nothing, Nothing, ListBindingHelper.GetListItemProperties(_list).Find(fieldName, True))
+        End Function
+
+        ''' <summary>Fills the rows with the data source's objects in the order of the main view's sort.</summary>
+        Private Sub ShowRows()
+            Dim view = TryCast(_mainView, ColumnView)
+            If view Is Nothing OrElse Columns.Count = 0 OrElse IsCurrentCellInEditMode Then Return
+            Dim items As New List(Of Object)
+            If _list IsNot Nothing Then items.AddRange(_list.Cast(Of Object))
+            For Each sorting In view.SortInfo.Where(Function(s) s.SortOrder <> ColumnSortOrder.None).Reverse
+                Dim sortProperty = ItemProperty(sorting.Column.FieldName)
+                If sortProperty Is Nothing Then Continue For
+                Dim key As Func(Of Object, Object) = Function(item) sortProperty.GetValue(item)
+                items = If(sorting.SortOrder = ColumnSortOrder.Ascending, items.OrderBy(key, Comparer(Of Object).Default), items.OrderByDescending(key, Comparer(Of Object).Default)).ToList
+            Next
+            Do While Rows.Count - If(AllowUserToAddRows, 1, 0) < items.Count
+                Rows.Add()
+            Loop
+            Do While Rows.Count - If(AllowUserToAddRows, 1, 0) > items.Count
+                Rows.RemoveAt(items.Count)
+            Loop
+            For i = 0 To items.Count - 1
+                Rows(i).Tag = items(i)
+                ShowValues(Rows(i))
+            Next
+        End Sub
+
+        Private Sub ShowValues(row As DataGridViewRow)
+            For Each cell As DataGridViewCell In row.Cells
+                cell.Value = ItemProperty(Columns(cell.ColumnIndex).DataPropertyName)?.GetValue(row.Tag)
+            Next
+        End Sub
+
+        Private Sub OnListChanged(sender As Object, e As ListChangedEventArgs)
+            If Not _writing Then ShowRows()
+        End Sub
+
+        ''' <summary>Converts typed text to the column's property type, within a spin editor's limits.</summary>
+        Private Function TryParse(cellProperty As PropertyDescriptor, column As GridColumn, text As String, ByRef value As Object) As Boolean
+            Try
+                value = cellProperty.Converter.ConvertFromString(Nothing, Globalization.CultureInfo.CurrentCulture, text)
+            Catch ex As Exception
+                Return False
+            End Try
+            Dim spin = TryCast(column.ColumnEdit, RepositoryItemSpinEdit)
+            If spin IsNot Nothing AndAlso Not (spin.MinValue = 0 AndAlso spin.MaxValue = 0) Then
+                value = Convert.ChangeType(Math.Min(Math.Max(CDec(value), spin.MinValue), spin.MaxValue), cellProperty.PropertyType)
+            End If
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Writes the text of a cell that is left to the row's object; a row without one adds it to
+        ''' the data source. Text that does not convert is refused: the cell keeps its editor until
+        ''' it is corrected or Escape restores the value. The text is taken here, because Mono loses
+        ''' the value committed in the new row.
+        ''' </summary>
+        Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
+            MyBase.OnCellValidating(e)
+            Dim value As Object = Nothing
+            Dim text = CStr(e.FormattedValue)
+            If e.RowIndex < 0 OrElse String.IsNullOrEmpty(text) Then Return
+            Dim row = Rows(e.RowIndex)
+            Dim cellProperty = ItemProperty(Columns(e.ColumnIndex).DataPropertyName)
+            If cellProperty Is Nothing Then Return
+            e.Cancel = Not TryParse(cellProperty, DirectCast(Columns(e.ColumnIndex).Tag, GridColumn), text, value)
+            If e.Cancel Then Refuse(e.ColumnIndex, text)
+            If e.Cancel OrElse (row.Tag IsNot Nothing AndAlso Equals(cellProperty.GetValue(row.Tag), value)) Then Return
+            _writing = True
+            Try
+                If row.Tag Is Nothing Then
+                    row.Tag = _list.AddNew()
+                    TryCast(_list, ICancelAddNew)?.EndNew(_list.IndexOf(row.Tag))
+                End If
+                cellProperty.SetValue(row.Tag, value)
+            Finally
+                _writing = False
+            End Try
+            _changedItem = row.Tag
+        End Sub
+
+        ''' <summary>Mono converts the text to the cell's value before it validates; text that does not convert is refused.</summary>
+        Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
+            e.Cancel = True
+            e.ThrowException = False
+            Refuse(e.ColumnIndex, If(EditingControl Is Nothing, "", EditingControl.Text))
+        End Sub
+
+        Private Sub Refuse(columnIndex As Integer, text As String)
+            MessageBox.Show(Me, "'" & text & "' is not a valid " & Columns(columnIndex).HeaderText & ".", "Invalid value", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Sub
+
+        ''' <summary>A changed row shows its object's values, and takes its sorted place once another row is current.</summary>
+        Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
+            MyBase.OnCurrentCellChanged(e)
+            If _changedItem IsNot Nothing AndAlso IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf ShowChangedRow))
+        End Sub
+
+        Private Sub ShowChangedRow()
+            If _changedItem Is Nothing OrElse IsCurrentCellInEditMode Then Return
+            Dim current = If(CurrentCell Is Nothing, Nothing, Rows(CurrentCell.RowIndex))
+            If current IsNot Nothing AndAlso current.Tag Is _changedItem Then
+                ShowValues(current)
+            Else
+                _changedItem = Nothing
+                ShowRows()
+            End If
         End Sub
     End Class
 End Namespace

@@ -45,7 +45,7 @@ Public Class LayoutTests
     End Function
 
     ''' <summary>Runs an action and closes each message box it opens; returns how many there were.</summary>
-    Private Shared Function CountingMessageBoxes(action As Action) As Integer
+    Friend Shared Function CountingMessageBoxes(action As Action) As Integer
         Dim boxes = 0
         Using timer As New Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub()
