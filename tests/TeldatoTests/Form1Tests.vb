@@ -35,6 +35,14 @@ Public Class Form1Tests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Types a row's start time and BPM, then moves on to the row below.</summary>
+    Private Shared Sub EnterRow(grid As DataGridView, row As Integer, startTime As String, bpm As String)
+        TypeInto(grid, row, 0, startTime)
+        TypeInto(grid, row, 1, bpm)
+        grid.CurrentCell = grid.Rows(row + 1).Cells(0)
+        Application.DoEvents()
+    End Sub
+
     Private Shared Function Shown(grid As DataGridView) As String()
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value) & "/" & CStr(r.Cells(1).Value)).ToArray
     End Function
@@ -44,12 +52,8 @@ Public Class Form1Tests
         Using form As New Form1()
             form.Show()
             Dim grid = BpmGrid(form)
-            TypeInto(grid, 0, 0, "3000")
-            TypeInto(grid, 0, 1, "90")
-            TypeInto(grid, 1, 0, "1500")
-            TypeInto(grid, 1, 1, "120")
-            grid.CurrentCell = grid.Rows(2).Cells(0)
-            Application.DoEvents()
+            EnterRow(grid, 0, "3000", "90")
+            EnterRow(grid, 1, "1500", "120")
 
             Dim settings = DirectCast(grid.DataSource, BindingSource).Cast(Of Form1.BPMSetting).ToList
             Assert.Equal({"3000/90", "1500/120"}, settings.Select(Function(s) s.StartTime & "/" & s.BPM))
@@ -62,10 +66,7 @@ Public Class Form1Tests
         Using form As New Form1()
             form.Show()
             Dim grid = BpmGrid(form)
-            TypeInto(grid, 0, 0, "3000")
-            TypeInto(grid, 0, 1, "500")
-            grid.CurrentCell = grid.Rows(1).Cells(0)
-            Application.DoEvents()
+            EnterRow(grid, 0, "3000", "500")
             Dim setting = DirectCast(grid.DataSource, BindingSource).Cast(Of Form1.BPMSetting).Single
             Assert.Equal(400, setting.BPM)
             Assert.Equal({"3000/400"}, Shown(grid))
