@@ -204,7 +204,9 @@ Public Class CustomPropertyDescriptor
         If rootElement Is Nothing Then Exit Sub
 
         Dim obj As Object
-        If Not rootElement.Value Is Nothing Then
+        ' As in WriteXml, only a writable value type has its own text; a string or read-only
+        ' property keeps its value.
+        If Not SourcePropertyDescriptor.IsReadOnly And SourcePropertyDescriptor.PropertyType.IsValueType Then
             obj = SourcePropertyDescriptor.Converter.ConvertFromInvariantString(String.Concat(rootElement.Nodes.OfType(Of XText).Select(Function(t) t.Value)))
             SourcePropertyDescriptor.SetValue(source_Renamed, obj)
         End If
@@ -215,8 +217,9 @@ Public Class CustomPropertyDescriptor
         Dim tmpValue As String
         Dim item As PropertyDescriptor
         Dim tmpObj As Object
-        ' Child properties belong to the property's value, which is written back afterwards. A
-        ' structure is held as ValueType: passed on as Object, Visual Basic would copy it first.
+        ' Child properties belong to the property's value, which is written back afterwards unless
+        ' the property is read-only. A structure is held as ValueType: passed on as Object,
+        ' Visual Basic would copy it first.
         Dim owner As Object = SourcePropertyDescriptor.GetValue(source_Renamed)
         Dim structureOwner As ValueType = TryCast(owner, ValueType)
         For Each element2 In rootElement.Elements
@@ -231,7 +234,7 @@ Public Class CustomPropertyDescriptor
                 End If
             Next
         Next
-        SourcePropertyDescriptor.SetValue(source_Renamed, If(structureOwner, owner))
+        If Not SourcePropertyDescriptor.IsReadOnly Then SourcePropertyDescriptor.SetValue(source_Renamed, If(structureOwner, owner))
 
     End Sub
 

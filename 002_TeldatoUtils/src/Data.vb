@@ -153,8 +153,10 @@ Public Class Data
         Dim p As Reflection.PropertyInfo
         Dim p2 As Reflection.PropertyInfo
         Dim o As Object
+        Dim value As String
 
-
+        ' An empty list has no type to take a header from, so it gives an empty CSV.
+        If Data.Count = 0 Then Return ""
 
         ' Output Header
         For Each p In Data.Item(0).GetType.GetProperties
@@ -167,8 +169,13 @@ Public Class Data
         For Each o In Data
             line = ""
             For Each p2 In Data.Item(0).GetType.GetProperties
-                ' A property value of Nothing throws here.
-                line &= p2.GetValue(o).ToString & ColDel
+                ' Nothing gives an empty field. A value holding a delimiter, StringDel or a line
+                ' break is enclosed in StringDel, which is doubled inside it.
+                value = Convert.ToString(p2.GetValue(o))
+                If Not String.IsNullOrEmpty(StringDel) AndAlso (value.Contains(ColDel) OrElse value.Contains(RowDel) OrElse value.Contains(StringDel) OrElse value.Contains(vbCr) OrElse value.Contains(vbLf)) Then
+                    value = StringDel & value.Replace(StringDel, StringDel & StringDel) & StringDel
+                End If
+                line &= value & ColDel
             Next
             output &= line & RowDel
         Next
@@ -188,8 +195,10 @@ Public Class Data
         Dim RowDel As String = vbNewLine
         If CSV.Contains(vbNewLine) Then
             RowDel = vbNewLine
-        Else
+        ElseIf CSV.Contains(vbCr) Then
             RowDel = vbCr
+        Else
+            RowDel = vbLf
         End If
         Dim ColDel As String = ";"
 
@@ -200,8 +209,8 @@ Public Class Data
 
         Dim DT As New System.Data.DataTable
 
-        ' Only the first character of RowDel is used, so rows split on CR. The LF left at the
-        ' start of the next row is removed by the field Trim.
+        ' Only the first character of RowDel is used, so CR LF rows split on CR. The LF left at
+        ' the start of the next row is removed by the field Trim.
         For Each r As String In CSV.Split(CChar(RowDel))
             If i = True Then
                 ' Splitt By...
@@ -211,7 +220,7 @@ Public Class Data
                     If ch = vbTab Then TaCount += 1
                 Next
                 If CoCount > SzCount Then ColDel = ","
-                If TaCount > CoCount Then ColDel = vbTab
+                If TaCount > CoCount AndAlso TaCount > SzCount Then ColDel = vbTab
 
                 Dim ColNum As Long = 0
                 For Each s As String In r.Split(CChar(ColDel))

@@ -99,37 +99,37 @@ Public Class DateTimeHelper
             ' Truncate date if required
             If detail < DetailType.Milliseconds Then
                 If firstDate.Millisecond > 0 OrElse secondDate.Millisecond > 0 Then
-                    firstDate.AddMilliseconds(-firstDate.Millisecond)
-                    secondDate.AddMilliseconds(-secondDate.Millisecond)
-                    firstDate.AddSeconds(1)
-                    secondDate.AddSeconds(1)
+                    firstDate = firstDate.AddMilliseconds(-firstDate.Millisecond)
+                    secondDate = secondDate.AddMilliseconds(-secondDate.Millisecond)
+                    firstDate = firstDate.AddSeconds(1)
+                    secondDate = secondDate.AddSeconds(1)
                 End If
             End If
 
             If detail < DetailType.Seconds Then
                 If firstDate.Second > 0 OrElse secondDate.Second > 0 Then
-                    firstDate.AddSeconds(-firstDate.Second)
-                    secondDate.AddSeconds(-secondDate.Second)
-                    firstDate.AddMinutes(1)
-                    secondDate.AddMinutes(1)
+                    firstDate = firstDate.AddSeconds(-firstDate.Second)
+                    secondDate = secondDate.AddSeconds(-secondDate.Second)
+                    firstDate = firstDate.AddMinutes(1)
+                    secondDate = secondDate.AddMinutes(1)
                 End If
             End If
 
             If detail < DetailType.Minutes Then
                 If firstDate.Minute > 0 OrElse secondDate.Minute > 0 Then
-                    firstDate.AddMinutes(-firstDate.Minute)
-                    secondDate.AddMinutes(-secondDate.Minute)
-                    firstDate.AddHours(1)
-                    secondDate.AddHours(1)
+                    firstDate = firstDate.AddMinutes(-firstDate.Minute)
+                    secondDate = secondDate.AddMinutes(-secondDate.Minute)
+                    firstDate = firstDate.AddHours(1)
+                    secondDate = secondDate.AddHours(1)
                 End If
             End If
 
             If detail < DetailType.Hours Then
                 If firstDate.Hour > 0 OrElse secondDate.Hour > 0 Then
-                    firstDate.AddHours(-firstDate.Hour)
-                    secondDate.AddHours(-secondDate.Hour)
-                    firstDate.AddDays(1)
-                    secondDate.AddDays(1)
+                    firstDate = firstDate.AddHours(-firstDate.Hour)
+                    secondDate = secondDate.AddHours(-secondDate.Hour)
+                    firstDate = firstDate.AddDays(1)
+                    secondDate = secondDate.AddDays(1)
                 End If
             End If
 
@@ -165,7 +165,7 @@ Public Class DateTimeHelper
                 ' comes from AddYears. Below the threshold, or with the flag off, Millennia stays
                 ' Nothing and that span is counted by the next enabled unit. For example, a 2-year
                 ' gap with CalculateYears off shows up as 24 months.
-                If Me.Difference.TotalDays >= 365249 AndAlso CalculateMillennia Then
+                If Me.Difference.TotalDays >= 365242 AndAlso CalculateMillennia Then
                     Me.Millennia = 0
                     ' The loop always steps one unit past EarlierDate. AddYears, AddMonths and the
                     ' other Add methods throw ArgumentOutOfRangeException if that step would go
@@ -189,7 +189,7 @@ Public Class DateTimeHelper
                     Me.Centuries -= 1
                 End If
 
-                If Me.Difference.TotalDays >= 3653 AndAlso CalculateDecades Then
+                If Me.Difference.TotalDays >= 3652 AndAlso CalculateDecades Then
                     Me.Decades = 0
                     Do While workingDate >= Me.EarlierDate
                         workingDate = workingDate.AddYears(-10)
@@ -354,7 +354,7 @@ Public Class DateTimeHelper
                 firstDate = firstDate.AddMinutes(minutes)
                 firstDate = firstDate.AddSeconds(seconds)
                 firstDate = firstDate.AddMilliseconds(milliseconds)
-                Return New DateDifferential(firstDate, secondDate, calculateMillennia, calculateCenturies, calculateDecades, calculateYears, calculateMonths, calculateWeeks, calculateDays, detail)
+                Return New DateDifferential(secondDate, firstDate, calculateMillennia, calculateCenturies, calculateDecades, calculateYears, calculateMonths, calculateWeeks, calculateDays, detail)
             ElseIf differentialType = DateDifferentialType.Descending Then
                 secondDate = secondDate.AddYears((-millennia * 1000))
                 secondDate = secondDate.AddYears((-centuries * 100))
@@ -367,7 +367,7 @@ Public Class DateTimeHelper
                 secondDate = secondDate.AddMinutes(-minutes)
                 secondDate = secondDate.AddSeconds(-seconds)
                 secondDate = secondDate.AddMilliseconds(-milliseconds)
-                Return New DateDifferential(secondDate, firstDate, calculateMillennia, calculateCenturies, calculateDecades, calculateYears, calculateMonths, calculateWeeks, calculateDays, detail)
+                Return New DateDifferential(firstDate, secondDate, calculateMillennia, calculateCenturies, calculateDecades, calculateYears, calculateMonths, calculateWeeks, calculateDays, detail)
             Else
                 ' In this branch both dates are startingDate, so the result is Equal and every
                 ' unit count stays Nothing.
@@ -550,7 +550,7 @@ Public Class DateTimeHelper
             Dim seperatedCleanString() As String = tmp.Split(","c)
             If seperatedCleanString.Length > 1 Then
                 tmp = tmp.Replace(If(seperatedCleanString.Length = 2, ",", "") _
-                                + seperatedCleanString(seperatedCleanString.Length - 1), " and " _
+                                + seperatedCleanString(seperatedCleanString.Length - 1), " and" _
                                 + seperatedCleanString(seperatedCleanString.Length - 1))
             End If
 

@@ -77,7 +77,8 @@ Public Class Files
     ''' </summary>
     Public Shared Function GetNotUsedFileName(FileName As String) As String
         If File.Exists(FileName) Then
-            Dim fileStringFormat As String = FileName.Substring(0, FileName.Length - Path.GetExtension(FileName).Length) & " ({0})" & Path.GetExtension(FileName)
+            ' Braces in the name are doubled so that String.Format keeps them as text.
+            Dim fileStringFormat As String = FileName.Substring(0, FileName.Length - Path.GetExtension(FileName).Length).Replace("{", "{{").Replace("}", "}}") & " ({0})" & Path.GetExtension(FileName).Replace("{", "{{").Replace("}", "}}")
             Dim OutString As String
             Dim counter As Long = 1
             OutString = String.Format(fileStringFormat, counter)
@@ -107,14 +108,15 @@ Public Class Files
         Return l
     End Function
     Public Shared Function GetBytesFromFile(FileName As String) As Byte()
-        ' This FileStream constructor opens for read and write, so a file that cannot be opened
-        ' for writing fails here. Files over Integer.MaxValue bytes make CInt throw.
-        Dim fs As New FileStream(FileName, FileMode.Open)
-        Dim br As New BinaryReader(fs)
-        Dim bytes As Byte() = br.ReadBytes(CInt(fs.Length))
-        br.Close()
-        fs.Close()
-        Return bytes
+        ' The file is opened for reading only, also while another process writes to it. Files
+        ' over Integer.MaxValue bytes make CInt throw; the file is closed all the same.
+        Using fs As New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            Dim br As New BinaryReader(fs)
+            Dim bytes As Byte() = br.ReadBytes(CInt(fs.Length))
+            br.Close()
+            fs.Close()
+            Return bytes
+        End Using
     End Function
 
     Public Shared Function MirrorDirectory(Source As String, Destination As String, DeleteExisting As Boolean, NoWarningOnError As Boolean) As Boolean

@@ -13,8 +13,9 @@ Public Class IdleTime
         info.cbSize = CUInt(Marshal.SizeOf(info))
 
         If GetLastInputInfo(info) Then
-            ' Both values are milliseconds since system start.
-            Return TimeSpan.FromMilliseconds(Environment.TickCount - info.dwTime)
+            ' Both values are milliseconds since system start, in 32 bits that wrap after about
+            ' 49.7 days; the masked difference stays right across the wrap.
+            Return TimeSpan.FromMilliseconds((CLng(Environment.TickCount) - info.dwTime) And &HFFFFFFFFL)
         Else
             Return Nothing
         End If

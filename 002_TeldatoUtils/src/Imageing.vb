@@ -40,11 +40,12 @@ Public Class Imageing
             System.Drawing.Drawing2D.InterpolationMode.HighQualityBilinear
 
             ' Bild aufs Ziel zeichnen
-            .DrawImage(myPicture, 0, 0, newX - 1,
-                       newY - 1)
+            .DrawImage(myPicture, 0, 0, newX,
+                       newY)
             .Save()
 
         End With
+        myGraphic.Dispose()
 
         Return bmpResized
 

@@ -119,6 +119,12 @@ Public Class MathParser
         Do While InStr(mathExpr, "(") <> 0
             lBr = InStr(mathExpr, ")")
             fBr = InStr(mathExpr, "(")
+            ' A '(' with no ')' after it cannot be reduced.
+            If lBr < fBr Then
+                mathErrorDesc = "Syntax Error #6: Missing ')' in: '" & mathExpr & "'"
+                mathError = True
+                Return 0
+            End If
             Do
                 isFun = False
                 toRepl = InStr(fBr + 1, mathExpr, "(")

@@ -227,13 +227,16 @@ Partial Public Class Settings
         End If
 
         Try
-            Dim reg As Microsoft.Win32.RegistryKey = UserAppRegistryKey.CreateSubKey("FensterStatus")
+            Dim appKey As Microsoft.Win32.RegistryKey = UserAppRegistryKey
+            Dim reg As Microsoft.Win32.RegistryKey = appKey.CreateSubKey("FensterStatus")
             Dim parts() As String
             Dim key As String
             ' The stored value has the form "Width|Height|Left|Top|WindowState", as written by
             ' Window_SaveSize. It is keyed by Window.Name, so forms sharing a Name share one
             ' entry.
             key = reg.GetValue(Window.Name, "")
+            reg.Close()
+            appKey.Close()
             If key <> "" Then
                 parts = key.Split("|")
                 ' This is the centre of the saved rectangle. Example: width 800, height 600,
@@ -260,11 +263,11 @@ Partial Public Class Settings
             Dim oldpoint As New Point(Window.Left + Window.Width / 2, Window.Top + Window.Height / 2)
 
             Dim oldscreen = Screen.FromPoint(oldpoint)
-            ' Reached when nothing was saved or the saved centre is off-screen. The position
-            ' uses only the working area's size. Example: width 1920 and window width 800 give
-            ' Left 560.
-            Window.Left = (oldscreen.WorkingArea.Width - Window.Width) / 2
-            Window.Top = (oldscreen.WorkingArea.Height - Window.Height) / 2
+            ' Reached when nothing was saved or the saved centre is off-screen. The window is
+            ' centred in its screen's working area. Example: left 0, width 1920 and window width
+            ' 800 give Left 560.
+            Window.Left = oldscreen.WorkingArea.Left + (oldscreen.WorkingArea.Width - Window.Width) / 2
+            Window.Top = oldscreen.WorkingArea.Top + (oldscreen.WorkingArea.Height - Window.Height) / 2
 
         Catch ex As Exception
             ' Errors such as a value with fewer than five parts are only logged. The form
@@ -294,8 +297,11 @@ Partial Public Class Settings
         key &= "|"
         key &= Window.WindowState
 
-        reg = UserAppRegistryKey.CreateSubKey("FensterStatus")
+        Dim appKey As Microsoft.Win32.RegistryKey = UserAppRegistryKey
+        reg = appKey.CreateSubKey("FensterStatus")
         reg.SetValue(Window.Name, key, Microsoft.Win32.RegistryValueKind.String)
+        reg.Close()
+        appKey.Close()
         Debugging.WriteLine("Settings.Window_SaveSize - Ende")
     End Sub
 #End Region
@@ -407,8 +413,8 @@ Partial Public Class Settings
         For Each CurrentGroup As DevExpress.XtraEditors.TileGroup In Tile.Groups
             XML &= "<Group>"
             Dim GroupName As String = CurrentGroup.Name
-            ' A fresh GUID is generated on every save. An unnamed group therefore matches
-            ' nothing on restore, and restore creates a new group under that GUID.
+            ' An unnamed group is saved under a fresh GUID. On restore that GUID takes the next
+            ' unnamed group that is not placed yet.
             If String.IsNullOrWhiteSpace(GroupName) Then
                 GroupName = Guid.NewGuid.ToString
             End If
@@ -476,9 +482,13 @@ Partial Public Class Settings
             For Each GroupElement As XElement In GroupsElement.Elements.Where(Function(x) x.Name.LocalName = "Group")
                 Dim ItemIndex As Long = 0
                 Dim GroupName As String = GroupElement.Element("Name").Value
-                ' When no group has this name, a new group with that name is created, so saved
-                ' groups reappear even if the control no longer defines them.
+                ' When no group has this name, nor an unnamed group for a GUID, a new group with
+                ' that name is created, so saved groups reappear even if the control no longer
+                ' defines them.
                 Dim CurrentGroup As DevExpress.XtraEditors.TileGroup = CType(Tile.Groups, IEnumerable(Of DevExpress.XtraEditors.TileGroup)).Where(Function(x) x.Name = GroupName).FirstOrDefault
+                If CurrentGroup Is Nothing AndAlso Guid.TryParse(GroupName, Nothing) Then
+                    CurrentGroup = CType(Tile.Groups, IEnumerable(Of DevExpress.XtraEditors.TileGroup)).Skip(CInt(GroupIndex)).Where(Function(x) String.IsNullOrWhiteSpace(x.Name)).FirstOrDefault
+                End If
 
                 If CurrentGroup Is Nothing Then
                     CurrentGroup = New DevExpress.XtraEditors.TileGroup With {.Name = GroupName}
@@ -671,13 +681,16 @@ Partial Public Class Settings
     ''' without a message, which includes a missing folder. A partly written archive may remain.
     ''' </summary>
     Public Shared Function ExportUserData(Dateiname As String) As Boolean
+        Dim archive As FileStream = Nothing
+        Dim s As FileStream = Nothing
         Try
             'Lösche bestehende Datei bzw. Ordner
             If File.Exists(Dateiname) Then File.Delete(Dateiname)
 
             'Benenne das zip-Archiv
             Dim ZipFile As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
-            ZipFile = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(Dateiname))
+            archive = File.Create(Dateiname)
+            ZipFile = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(archive)
 
             ZipFile.SetComment("UserSettings" & My.Application.Info.ProductName)
             ZipFile.SetLevel(9)
@@ -687,7 +700,6 @@ Partial Public Class Settings
             Dim index As Int64 = 1
             Dim buffer() As Byte
 
-            Dim s As FileStream
             For Each datei In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Teldato.net\" & My.Application.Info.ProductName, "*", SearchOption.AllDirectories)
                 ' The roaming prefix is replaced so that entries are relative. Example:
                 ' "...\Roaming\Teldato.net\App\Layout\a.xml" becomes
@@ -716,6 +728,9 @@ Partial Public Class Settings
 
             Return True
         Catch ex As Exception
+            ' The file being read and the archive are closed, so that neither stays locked.
+            If s IsNot Nothing Then s.Close()
+            If archive IsNot Nothing Then archive.Close()
             Return False
         End Try
     End Function
@@ -897,7 +912,7 @@ Partial Public Class Settings
     ''' <param name="Categorie">Gruppe oder Unterkategorie oder Nothing</param>
     Public Shared Function GetCategories(Categorie As String, DefaultValue As Object, Priority As SettingPriority, ApplicationID As String) As String()
         ' HKLM subkey names are taken first. Under Priority.User, or when HKLM had none, the
-        ' HKCU policy key's names replace them whenever that key exists. The two lists are
+        ' HKCU key's names replace them whenever that key exists. The two lists are
         ' never merged, and Nothing is returned when both keys are absent.
         Dim reg As RegistryKey
         Dim Value As String() = Nothing
@@ -918,7 +933,7 @@ Partial Public Class Settings
         'HKCU
         Try
             If Priority = SettingPriority.User Or Value Is Nothing Then
-                reg = Registry.CurrentUser.OpenSubKey(String.Format("Software\\Policies\\Teldato.net\\{0}{1}", ApplicationID, SubKey), False)
+                reg = Registry.CurrentUser.OpenSubKey(String.Format("Software\\Teldato.net\\{0}{1}", ApplicationID, SubKey), False)
                 If Not reg Is Nothing Then
                     Value = reg.GetSubKeyNames()
                     reg.Close()
@@ -1111,8 +1126,9 @@ Partial Public Class Settings
         End Function
 
         Public Shared Sub SaveLayouts(data() As Byte, Name As String)
-            ' Unlike LayoutXMLStore, this does not create the folder. An existing zip with
+            ' Like LayoutXMLStore, this creates the folder when needed. An existing zip with
             ' this name is overwritten.
+            Directory.CreateDirectory(LayoutStore)
             Dim file As String = LayoutStore & "\" & Name & ".zip"
             Dim fs = IO.File.Create(file)
             fs.Write(data, 0, data.Length)

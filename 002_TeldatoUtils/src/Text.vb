@@ -223,6 +223,8 @@ Public Class Text
         Dim r = TryCast(sender, RichEditControl)
         If r IsNot Nothing Then
             SetDefaultRichTextFont(r)
+        ElseIf TypeOf sender Is RichEditDocumentServer Then
+            SetDefaultRichTextFont(DirectCast(sender, RichEditDocumentServer))
         End If
     End Sub
 

@@ -53,6 +53,10 @@ Public Class CustomPropertyDescriptorTests
         Dim copy As New Machine
         Call New CustomPropertyDescriptor(copy, "Origin", "Origin").ReadXML(element)
         Assert.Equal(New Point(-7, 13), copy.Origin)
+
+        ' A string gets no text from WriteXml, so reading its empty element keeps the value.
+        Call New CustomPropertyDescriptor(copy, "Label", "Label").ReadXML(element)
+        Assert.Equal("m1", copy.Label)
     End Sub
 
 End Class

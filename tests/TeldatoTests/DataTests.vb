@@ -64,6 +64,11 @@ Public Class DataTests
         Dim people As New List(Of Object) From {New Person With {.Name = "Ann", .Age = 30}, New Person With {.Name = "Bob", .Age = 41}}
         Assert.Equal("Name;Age;" & vbNewLine & "Ann;30;" & vbNewLine & "Bob;41;" & vbNewLine, Data.EncodeCSV(people))
         Assert.Equal("Name,Age,|Ann,30,|Bob,41,|", Data.EncodeCSV(people, ",", "|", """"))
+
+        ' Delimiters, quotes and line breaks stay inside a quoted field; Nothing is an empty field.
+        Dim odd As New List(Of Object) From {New Person With {.Name = "Doe; ""J""", .Age = 1}, New Person With {.Name = "A" & vbLf & "B"}, New Person With {.Age = 2}}
+        Assert.Equal("Name;Age;" & vbNewLine & """Doe; """"J"""""";1;" & vbNewLine & """A" & vbLf & "B"";0;" & vbNewLine & ";2;" & vbNewLine, Data.EncodeCSV(odd))
+        Assert.Equal("", Data.EncodeCSV(New List(Of Object)))
     End Sub
 
     <Fact>
@@ -78,6 +83,9 @@ Public Class DataTests
         Assert.Equal({"Column 0", "Column 1"}, noHeadline.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
         Assert.Equal(2, noHeadline.Rows.Count)
         Assert.Equal("c", noHeadline.Rows(1)(0))
+
+        Dim lineFeeds = Data.DecodeCSV("Name;Age" & vbLf & "Ann;30" & vbLf & "Bob;41")
+        Assert.Equal({"Ann", "30", "Bob", "41"}, lineFeeds.Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray.Cast(Of String)))
     End Sub
 
     <Fact>

@@ -34,12 +34,14 @@ Public Class DateTimeHelperTests
         Dim gap As New DateTimeHelper.DateDifferential(New Date(2020, 1, 1), New Date(2022, 3, 15, 10, 30, 0))
         Assert.Equal(DateTimeHelper.DateDifferential.DateDifferentialType.Ascending, gap.Type)
         Assert.Equal({2, 2, 2, 0, 10, 30, 0}, {gap.Years, gap.Months, gap.Weeks, gap.Days, gap.Hours, gap.Minutes, gap.Seconds}.Select(Function(n) n.Value))
-        Assert.Equal("2 years, 2 months, 2 weeks, 10 Hours, and  30 Minutes", gap.ToString)
+        Assert.Equal("2 years, 2 months, 2 weeks, 10 Hours, and 30 Minutes", gap.ToString)
 
         Dim back As New DateTimeHelper.DateDifferential(New Date(2020, 1, 2), New Date(2020, 1, 1), DateTimeHelper.DateDifferential.DetailType.Days)
         Assert.Equal(DateTimeHelper.DateDifferential.DateDifferentialType.Descending, back.Type)
         Assert.Equal("1 day", back.ToString)
         Assert.Null(back.Hours)
+        ' With detail Days the times are dropped, so Jan 1 10:00 to Jan 3 09:00 is two days.
+        Assert.Equal("2 days", New DateTimeHelper.DateDifferential(New Date(2020, 1, 1, 10, 0, 0), New Date(2020, 1, 3, 9, 0, 0), DateTimeHelper.DateDifferential.DetailType.Days).ToString)
 
         Dim same As New DateTimeHelper.DateDifferential(New Date(2020, 1, 1), New Date(2020, 1, 1))
         Assert.Equal(DateTimeHelper.DateDifferential.DateDifferentialType.Equal, same.Type)
@@ -51,10 +53,12 @@ Public Class DateTimeHelperTests
         Dim start As New Date(2020, 1, 1)
         Dim later = DateTimeHelper.DateDifferential.CreateDifferential(0, 0, 0, 1, 2, 0, 3, 4, 0, 0, 0, DateTimeHelper.DateDifferential.DateDifferentialType.Ascending, DateTimeHelper.DateDifferential.DetailType.Milliseconds, start)
         Assert.Equal(New Date(2021, 3, 4, 4, 0, 0), later.LaterDate)
-        Assert.Equal("1 year, 2 months, 3 days, and  4 Hours", later.ToString)
+        Assert.Equal(DateTimeHelper.DateDifferential.DateDifferentialType.Ascending, later.Type)
+        Assert.Equal("1 year, 2 months, 3 days, and 4 Hours", later.ToString)
 
         Dim earlier = DateTimeHelper.DateDifferential.CreateDifferential(0, 0, 0, 0, 0, 1, 2, 0, 0, 0, 0, DateTimeHelper.DateDifferential.DateDifferentialType.Descending, DateTimeHelper.DateDifferential.DetailType.Milliseconds, start)
         Assert.Equal(New Date(2019, 12, 23), earlier.EarlierDate)
+        Assert.Equal(DateTimeHelper.DateDifferential.DateDifferentialType.Descending, earlier.Type)
 
         Dim fromDate = DateTimeHelper.DateDifferential.CreateDifferential(New Date(3, 2, 1, 10, 0, 0), start, DateTimeHelper.DateDifferential.DateDifferentialType.Ascending)
         Assert.Equal(New Date(2022, 2, 1, 10, 0, 0), fromDate.LaterDate)

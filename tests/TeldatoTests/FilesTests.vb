@@ -26,6 +26,10 @@ Public Class FilesTests
         Assert.Equal(notes & " (1)", Files.GetNotUsedFileName(notes))
         File.WriteAllText(notes & " (1)", "")
         Assert.Equal(notes & " (2)", Files.GetNotUsedFileName(notes))
+
+        Dim braces = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(report), "{x}")).FullName, "a{0}.txt")
+        File.WriteAllText(braces, "")
+        Assert.Equal(Path.Combine(Path.GetDirectoryName(braces), "a{0} (1).txt"), Files.GetNotUsedFileName(braces))
     End Sub
 
     <Fact>

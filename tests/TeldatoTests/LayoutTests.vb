@@ -172,7 +172,9 @@ Public Class LayoutTests
         Dim news As New TileGroup With {.Name = "News", .Text = "Neuigkeiten", .Tag = "n"}
         news.Items.Add(New TileItem With {.Name = "Mail", .IsLarge = True})
         news.Items.Add(New TileItem With {.Name = "Calc"})
-        For Each group In {tools, news, New TileGroup With {.Name = "Extra"}}
+        Dim unnamed As New TileGroup
+        unnamed.Items.Add(New TileItem With {.Name = "Clock"})
+        For Each group In {tools, news, New TileGroup With {.Name = "Extra"}, unnamed}
             source.Groups.Add(group)
         Next
         Dim xml = Settings.DevExpress_SaveLayoutToString(source)
@@ -183,13 +185,17 @@ Public Class LayoutTests
         targetNews.Items.Add(New TileItem With {.Name = "Mail"})
         Dim targetTools As New TileGroup With {.Name = "Tools"}
         targetTools.Items.Add(New TileItem With {.Name = "Calc"})
-        For Each group In {targetNews, targetTools, New TileGroup With {.Name = "Local"}}
+        Dim targetUnnamed As New TileGroup
+        targetUnnamed.Items.Add(New TileItem With {.Name = "Clock"})
+        For Each group In {targetNews, targetTools, New TileGroup With {.Name = "Local"}, targetUnnamed}
             target.Groups.Add(group)
         Next
         Settings.DevExpress_RestoreLayoutFromString(xml, target)
 
         Assert.Equal(90, target.ItemSize)
-        Assert.Equal({"Tools", "News", "Extra", "Local"}, target.Groups.Select(Function(g) g.Name))
+        ' The unnamed group, saved under a GUID, is found again instead of added anew.
+        Assert.Equal({"Tools", "News", "Extra", Nothing, "Local"}, target.Groups.Select(Function(g) g.Name))
+        Assert.Same(targetUnnamed, target.Groups(3))
         Assert.Empty(target.Groups(0).Items)
         Assert.False(target.Groups(0).Visible)
         Assert.Equal({"Mail", "Calc"}, target.Groups(1).Items.Select(Function(i) i.Name))

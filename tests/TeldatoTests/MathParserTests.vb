@@ -42,6 +42,9 @@ Public Class MathParserTests
         Assert.Equal(0D, parser.ParseMath("1+A"))
         Assert.StartsWith("Syntax Error #1: Not a number", parser.GetErrDesc)
 
+        Assert.Equal(0D, parser.ParseMath("2*(1+2"))
+        Assert.StartsWith("Syntax Error #6: Missing ')'", parser.GetErrDesc)
+
         Assert.Equal(0D, parser.ParseMath(""))
         Assert.False(parser.GetErr)
     End Sub

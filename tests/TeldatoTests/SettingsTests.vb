@@ -48,15 +48,15 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub GetCategoriesListsMachineSubkeysOrUserPolicySubkeys()
+    Public Sub GetCategoriesListsMachineSubkeysOrUserSubkeys()
         Const App As String = "CategoryApp"
         Assert.Null(Settings.GetCategories(Nothing, Nothing, Settings.SettingPriority.Machine, App))
         WriteValue(RegistryHive.LocalMachine, "Software\Teldato.net\" & App & "\Printers\Front", Nothing, Nothing)
         WriteValue(RegistryHive.LocalMachine, "Software\Teldato.net\" & App & "\Printers\Back", Nothing, Nothing)
         ' Mono keeps registry key names in lower case.
         Assert.Equal({"back", "front"}, Settings.GetCategories("Printers", Nothing, Settings.SettingPriority.Machine, App).Select(Function(n) n.ToLower).OrderBy(Function(n) n))
-        WriteValue(RegistryHive.CurrentUser, "Software\Policies\Teldato.net\" & App & "\Printers\Locked", Nothing, Nothing)
-        Assert.Equal({"locked"}, Settings.GetCategories("Printers", Nothing, Settings.SettingPriority.User, App).Select(Function(n) n.ToLower))
+        Settings.SetUserSetting("Model", "Printers\Desk", "P1", RegistryValueKind.String, App)
+        Assert.Equal({"desk"}, Settings.GetCategories("Printers", Nothing, Settings.SettingPriority.User, App).Select(Function(n) n.ToLower))
     End Sub
 
     <Fact>
@@ -159,7 +159,7 @@ Public Class SettingsTests
         Assert.Empty(back("Main_layout_8"))
         Assert.Null(Settings.MultiLayout.ByteToLayouts({}))
 
-        Settings.LayoutXMLStore("x").ToString()
+        Settings.ClearXMLLayouts()
         Settings.MultiLayout.SaveLayouts(zipped, "Team")
         Assert.Equal(zipped, Settings.MultiLayout.LoadLayouts("Team"))
         Settings.MultiLayout.DeleteLayouts("Team")
