@@ -78,7 +78,8 @@ Public Class Files
     Public Shared Function GetNotUsedFileName(FileName As String) As String
         If File.Exists(FileName) Then
             ' Braces in the name are doubled so that String.Format keeps them as text.
-            Dim fileStringFormat As String = FileName.Substring(0, FileName.Length - Path.GetExtension(FileName).Length).Replace("{", "{{").Replace("}", "}}") & " ({0})" & Path.GetExtension(FileName).Replace("{", "{{").Replace("}", "}}")
+            Dim formatName As String = FileName.Replace("{", "{{").Replace("}", "}}")
+            Dim fileStringFormat As String = formatName.Substring(0, formatName.Length - Path.GetExtension(formatName).Length) & " ({0})" & Path.GetExtension(formatName)
             Dim OutString As String
             Dim counter As Long = 1
             OutString = String.Format(fileStringFormat, counter)
