@@ -13,30 +13,30 @@ Public Class CustomPropertyDescriptor
     Inherits System.ComponentModel.PropertyDescriptor
 
 #Region "Declarations"
-    Private name_Renamed As String
-    Private Category_Renamed As String
-    Private sourcePropertyDescriptor_Renamed As System.ComponentModel.PropertyDescriptor
-    Private source_Renamed As Object
+    Private m_Name As String
+    Private m_Category As String
+    Private m_SourcePropertyDescriptor As System.ComponentModel.PropertyDescriptor
+    Private m_Source As Object
 #End Region
 
 #Region "Constructor"
     Public Sub New(ByVal source As Object, ByVal name As String, ByVal targetPath As String)
         MyBase.New(name, Nothing)
-        Me.name_Renamed = name
-        Me.source_Renamed = source
+        Me.m_Name = name
+        Me.m_Source = source
         ' targetPath must name a property directly on source; if none matches, the constructor
         ' throws.
-        sourcePropertyDescriptor_Renamed = TypeDescriptor.GetProperties(source)(targetPath)
+        m_SourcePropertyDescriptor = TypeDescriptor.GetProperties(source)(targetPath)
         If Me.SourcePropertyDescriptor Is Nothing Then
             Throw New Exception("Can't bind to the source with the " & targetPath & " property")
         End If
     End Sub
     Public Sub New(ByVal source As Object, ByVal name As String, ByVal targetPath As String, ByVal Category As String)
         MyBase.New(name, Nothing)
-        Me.name_Renamed = name
-        Me.Category_Renamed = Category
-        Me.source_Renamed = source
-        sourcePropertyDescriptor_Renamed = TypeDescriptor.GetProperties(source)(targetPath)
+        Me.m_Name = name
+        Me.m_Category = Category
+        Me.m_Source = source
+        m_SourcePropertyDescriptor = TypeDescriptor.GetProperties(source)(targetPath)
         If Me.SourcePropertyDescriptor Is Nothing Then
             Throw New Exception("Can't bind to the source with the " & targetPath & " property")
         End If
@@ -48,16 +48,16 @@ Public Class CustomPropertyDescriptor
         Get
             ' An empty or missing category falls back to the base category, since the base was
             ' built without attributes.
-            If String.IsNullOrEmpty(Category_Renamed) Then
+            If String.IsNullOrEmpty(m_Category) Then
                 Return MyBase.Category
             Else
-                Return Category_Renamed
+                Return m_Category
             End If
         End Get
     End Property
     Public Overrides ReadOnly Property Name() As String
         Get
-            Return name_Renamed
+            Return m_Name
         End Get
     End Property
     Public Overrides ReadOnly Property ComponentType() As System.Type
@@ -80,12 +80,12 @@ Public Class CustomPropertyDescriptor
 #Region "Private Propertys"
     Private ReadOnly Property SourcePropertyDescriptor() As System.ComponentModel.PropertyDescriptor
         Get
-            Return Me.sourcePropertyDescriptor_Renamed
+            Return Me.m_SourcePropertyDescriptor
         End Get
     End Property
     Private ReadOnly Property Source() As Object
         Get
-            Return source_Renamed
+            Return m_Source
         End Get
     End Property
 #End Region
@@ -132,7 +132,7 @@ Public Class CustomPropertyDescriptor
         ' Only writable value-type values get text; a reference type such as String leaves the
         ' element empty.
         If Not SourcePropertyDescriptor.IsReadOnly And SourcePropertyDescriptor.PropertyType.IsValueType Then
-            obj = SourcePropertyDescriptor.GetValue(source_Renamed)
+            obj = SourcePropertyDescriptor.GetValue(m_Source)
             ' Invariant culture keeps the text independent of the user's locale; ReadXML parses it
             ' back with the invariant culture too.
             outString = SourcePropertyDescriptor.Converter.ConvertToInvariantString(obj)
@@ -144,7 +144,7 @@ Public Class CustomPropertyDescriptor
         For Each item In SourcePropertyDescriptor.GetChildProperties
             ' Each writable value-type child property becomes a child element named after it.
             If item.PropertyType.IsValueType And Not item.IsReadOnly Then
-                o = item.GetValue(SourcePropertyDescriptor.GetValue(source_Renamed))
+                o = item.GetValue(SourcePropertyDescriptor.GetValue(m_Source))
                 s = item.Converter.ConvertToInvariantString(o)
                 node2 = docXML.CreateElement(item.Name)
                 node2.AppendChild(docXML.CreateTextNode(s))
@@ -172,7 +172,7 @@ Public Class CustomPropertyDescriptor
 
         Dim obj As Object
         If Not SourcePropertyDescriptor.IsReadOnly And SourcePropertyDescriptor.PropertyType.IsValueType Then
-            obj = SourcePropertyDescriptor.GetValue(source_Renamed)
+            obj = SourcePropertyDescriptor.GetValue(m_Source)
             outString = SourcePropertyDescriptor.Converter.ConvertToInvariantString(obj)
             Element.SetValue(outString)
         End If
@@ -181,7 +181,7 @@ Public Class CustomPropertyDescriptor
         Dim o As Object
         For Each item In SourcePropertyDescriptor.GetChildProperties
             If item.PropertyType.IsValueType And Not item.IsReadOnly Then
-                o = item.GetValue(SourcePropertyDescriptor.GetValue(source_Renamed))
+                o = item.GetValue(SourcePropertyDescriptor.GetValue(m_Source))
                 s = item.Converter.ConvertToInvariantString(o)
                 element2 = New XElement(item.Name)
                 element2.SetValue(s)
@@ -208,7 +208,7 @@ Public Class CustomPropertyDescriptor
         ' property keeps its value.
         If Not SourcePropertyDescriptor.IsReadOnly And SourcePropertyDescriptor.PropertyType.IsValueType Then
             obj = SourcePropertyDescriptor.Converter.ConvertFromInvariantString(String.Concat(rootElement.Nodes.OfType(Of XText).Select(Function(t) t.Value)))
-            SourcePropertyDescriptor.SetValue(source_Renamed, obj)
+            SourcePropertyDescriptor.SetValue(m_Source, obj)
         End If
 
 
@@ -220,7 +220,7 @@ Public Class CustomPropertyDescriptor
         ' Child properties belong to the property's value, which is written back afterwards unless
         ' the property is read-only. A structure is held as ValueType: passed on as Object,
         ' Visual Basic would copy it first.
-        Dim owner As Object = SourcePropertyDescriptor.GetValue(source_Renamed)
+        Dim owner As Object = SourcePropertyDescriptor.GetValue(m_Source)
         Dim structureOwner As ValueType = TryCast(owner, ValueType)
         For Each element2 In rootElement.Elements
             tmpString = element2.Name.LocalName
@@ -234,7 +234,7 @@ Public Class CustomPropertyDescriptor
                 End If
             Next
         Next
-        If Not SourcePropertyDescriptor.IsReadOnly Then SourcePropertyDescriptor.SetValue(source_Renamed, If(structureOwner, owner))
+        If Not SourcePropertyDescriptor.IsReadOnly Then SourcePropertyDescriptor.SetValue(m_Source, If(structureOwner, owner))
 
     End Sub
 
