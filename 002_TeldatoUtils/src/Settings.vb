@@ -200,8 +200,7 @@ Partial Public Class Settings
     ''' </summary>
     Public Shared ReadOnly Property ApplicationData As String
         Get
-            Dim Folder As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Teldato.net\" & My.Application.Info.ProductName
-            Return Folder
+            Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Teldato.net\" & My.Application.Info.ProductName
         End Get
     End Property
 
@@ -210,8 +209,7 @@ Partial Public Class Settings
     ''' </summary>
     Public Shared ReadOnly Property CommonApplicationData As String
         Get
-            Dim Folder As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Teldato.net\" & My.Application.Info.ProductName
-            Return Folder
+            Return Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Teldato.net\" & My.Application.Info.ProductName
         End Get
     End Property
 
@@ -660,16 +658,13 @@ Partial Public Class Settings
     ''' </summary>
     Public Shared ReadOnly Property LayoutXMLStore(name As String) As String
         Get
-            Dim strFile As String
             Dim Folder As String = LayoutStore
 
             'Ordner wenn nötig erstellen
             If Directory.Exists(Folder) = False Then
                 Directory.CreateDirectory(Folder)
             End If
-            strFile = Folder & "\" & name & ".xml"
-
-            Return strFile
+            Return Folder & "\" & name & ".xml"
         End Get
     End Property
 
@@ -916,7 +911,6 @@ Partial Public Class Settings
         ' never merged, and Nothing is returned when both keys are absent.
         Dim reg As RegistryKey
         Dim Value As String() = Nothing
-        Dim ReturnParam As New SettingReturnParameter
         Dim SubKey As String = ""
         If String.IsNullOrEmpty(Categorie) = False Then SubKey = String.Format("\\{0}", Categorie)
 
@@ -969,8 +963,6 @@ Partial Public Class Settings
         ' Writes only to the plain HKCU key, so a policy value still wins in GetSetting.
         ' Missing keys are created.
         Dim reg As RegistryKey
-        Dim Value_ As Object = Nothing
-        Dim ReturnParam As New SettingReturnParameter
         Dim SubKey As String
 
         If String.IsNullOrEmpty(Categorie) = False Then
@@ -1011,8 +1003,6 @@ Partial Public Class Settings
         ' Creates and writes the key in the 64-bit view of HKLM, which needs write access
         ' there. There is no delete path, and SetValue rejects Nothing.
         Dim reg As RegistryKey
-        Dim Value_ As Object = Nothing
-        Dim ReturnParam As New SettingReturnParameter
         Dim SubKey As String
 
         If String.IsNullOrEmpty(Categorie) = False Then
