@@ -87,7 +87,7 @@ Public Class DateTimeHelper
             Me.New([date], System.DateTime.Now, detail)
         End Sub
         Public Sub New(ByVal firstDate As DateTime, ByVal secondDate As DateTime)
-            Me.New(firstDate, secondDate, (DateDifferential.DetailType.Milliseconds))
+            Me.New(firstDate, secondDate, DateDifferential.DetailType.Milliseconds)
         End Sub
         Public Sub New(ByVal firstDate As DateTime, ByVal secondDate As DateTime, ByVal detail As DateDifferential.DetailType)
             Me.New(firstDate, secondDate, True, True, True, True, True, True, True, detail)
@@ -322,7 +322,7 @@ Public Class DateTimeHelper
             ' Each field of minDateDiff is taken as an offset from DateTime.MinValue, which is
             ' 0001-01-01 00:00:00. For example, 0003-02-01 10:00 gives years 2, months 1 and hours
             ' 10. Millennia, centuries, decades and weeks are always passed as 0.
-            Return DateDifferential.CreateDifferential(0, 0, 0, (minDateDiff.Year - DateTime.MinValue.Year), (minDateDiff.Month - DateTime.MinValue.Month), 0, (minDateDiff.Day - DateTime.MinValue.Day), (minDateDiff.Hour - DateTime.MinValue.Hour), (minDateDiff.Minute - DateTime.MinValue.Minute), (minDateDiff.Second - DateTime.MinValue.Second), (minDateDiff.Millisecond - DateTime.MinValue.Millisecond), differentialType, DetailType.Milliseconds, startingDate)
+            Return DateDifferential.CreateDifferential(0, 0, 0, minDateDiff.Year - DateTime.MinValue.Year, minDateDiff.Month - DateTime.MinValue.Month, 0, minDateDiff.Day - DateTime.MinValue.Day, minDateDiff.Hour - DateTime.MinValue.Hour, minDateDiff.Minute - DateTime.MinValue.Minute, minDateDiff.Second - DateTime.MinValue.Second, minDateDiff.Millisecond - DateTime.MinValue.Millisecond, differentialType, DetailType.Milliseconds, startingDate)
         End Function
 
         Public Shared Function CreateDifferential(ByVal millennia As Integer, ByVal centuries As Integer, ByVal decades As Integer, ByVal years As Integer, ByVal months As Integer, ByVal weeks As Integer, ByVal days As Integer, ByVal hours As Integer, ByVal minutes As Integer, ByVal seconds As Integer, ByVal milliseconds As Integer, ByVal differentialType As DateDifferential.DateDifferentialType) As DateDifferential
@@ -343,12 +343,12 @@ Public Class DateTimeHelper
             If differentialType = DateDifferentialType.Ascending Then
                 ' Units are applied largest first, so the day-of-month clamping in AddMonths
                 ' happens after the year shift.
-                firstDate = firstDate.AddYears((millennia * 1000))
-                firstDate = firstDate.AddYears((centuries * 100))
-                firstDate = firstDate.AddYears((decades * 10))
+                firstDate = firstDate.AddYears(millennia * 1000)
+                firstDate = firstDate.AddYears(centuries * 100)
+                firstDate = firstDate.AddYears(decades * 10)
                 firstDate = firstDate.AddYears(years)
                 firstDate = firstDate.AddMonths(months)
-                firstDate = firstDate.AddDays((weeks * 7))
+                firstDate = firstDate.AddDays(weeks * 7)
                 firstDate = firstDate.AddDays(days)
                 firstDate = firstDate.AddHours(hours)
                 firstDate = firstDate.AddMinutes(minutes)
@@ -356,12 +356,12 @@ Public Class DateTimeHelper
                 firstDate = firstDate.AddMilliseconds(milliseconds)
                 Return New DateDifferential(secondDate, firstDate, calculateMillennia, calculateCenturies, calculateDecades, calculateYears, calculateMonths, calculateWeeks, calculateDays, detail)
             ElseIf differentialType = DateDifferentialType.Descending Then
-                secondDate = secondDate.AddYears((-millennia * 1000))
-                secondDate = secondDate.AddYears((-centuries * 100))
-                secondDate = secondDate.AddYears((-decades * 10))
+                secondDate = secondDate.AddYears(-millennia * 1000)
+                secondDate = secondDate.AddYears(-centuries * 100)
+                secondDate = secondDate.AddYears(-decades * 10)
                 secondDate = secondDate.AddYears(-years)
                 secondDate = secondDate.AddMonths(-months)
-                secondDate = secondDate.AddDays((-weeks * 7))
+                secondDate = secondDate.AddDays(-weeks * 7)
                 secondDate = secondDate.AddDays(-days)
                 secondDate = secondDate.AddHours(-hours)
                 secondDate = secondDate.AddMinutes(-minutes)

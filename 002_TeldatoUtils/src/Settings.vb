@@ -1108,7 +1108,7 @@ Partial Public Class Settings
                     r.Read(buf, 0, buf.Length)
                     ' Replace removes every ".xml" in the name, not only the ending, so
                     ' "a.xml.b" becomes "a.b". Duplicate entry names make Add throw.
-                    d.Add((e.Name.Replace(".xml", "")), buf)
+                    d.Add(e.Name.Replace(".xml", ""), buf)
                 End If
                 e = r.GetNextEntry
             End While
