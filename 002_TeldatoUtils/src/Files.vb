@@ -275,8 +275,8 @@ Public Class Files
         Dim sb As New StringBuilder(500)
         ' cch passes the buffer size in; on success sb holds the resource module path and
         ' ResourceID the string ID.
-        Dim _locName As Integer = sb.Capacity
-        Dim result As Integer = SHGetLocalizedName(Path, sb, _locName, ResourceID) ' returns 0 if Path is localized
+        Dim bufferLength As Integer = sb.Capacity
+        Dim result As Integer = SHGetLocalizedName(Path, sb, bufferLength, ResourceID) ' returns 0 if Path is localized
         If result = 0 Then
             Console.Write("Resource is in: """)
             Console.Write(sb.ToString())
@@ -285,8 +285,7 @@ Public Class Files
             ' sb.ToString() copies the text before the call, so the same builder can receive the
             ' expanded path.
             ExpandEnvironmentStrings(sb.ToString(), sb, sb.Capacity) ' resolve any env variables in the path
-            ' 1 + 2 = 3: the module is mapped only to read its resources, without running its
-            ' code.
+            ' The module is mapped only to read its resources, without running its code.
             Dim hInstance As IntPtr = LoadLibraryEx(sb.ToString(), IntPtr.Zero, DONT_RESOLVE_DLL_REFERENCES + LOAD_LIBRARY_AS_DATAFILE)
             If hInstance <> IntPtr.Zero Then
                 If LoadString(hInstance, ResourceID, sb, sb.Capacity) <> 0 Then
