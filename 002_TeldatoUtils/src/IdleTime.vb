@@ -10,7 +10,7 @@ Public Class IdleTime
     Public Shared Function GetInactiveTime() As TimeSpan?
         Dim info As New LASTINPUTINFO()
         ' cbSize must hold the structure size, 8 bytes, before the call.
-        info.cbSize = CUInt(Marshal.SizeOf(info))
+        info.cbSize = Marshal.SizeOf(info)
 
         If GetLastInputInfo(info) Then
             ' Both values are milliseconds since system start, in 32 bits that wrap after about
