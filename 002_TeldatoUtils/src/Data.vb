@@ -202,7 +202,7 @@ Public Class Data
         End If
         Dim ColDel As String = ";"
 
-        Dim i As Boolean = True
+        Dim FirstLine As Boolean = True
         Dim SzCount As Long
         Dim CoCount As Long
         Dim TaCount As Long
@@ -212,7 +212,7 @@ Public Class Data
         ' Only the first character of RowDel is used, so CR LF rows split on CR. The LF left at
         ' the start of the next row is removed by the field Trim.
         For Each r As String In CSV.Split(CChar(RowDel))
-            If i = True Then
+            If FirstLine = True Then
                 ' Splitt By...
                 For Each ch As Char In r.ToArray
                     If ch = ";" Then SzCount += 1
@@ -231,15 +231,15 @@ Public Class Data
                         ColNum += 1
                     End If
                 Next
-                i = False
+                FirstLine = False
                 ' Without a headline the first line also falls through and becomes a data row.
                 If Options.HasHeadline = True Then Continue For
             End If
 
-            If i = False OrElse Options.HasHeadline = False Then
+            If FirstLine = False OrElse Options.HasHeadline = False Then
                 ' Blank lines are skipped. A row with more fields than the first line throws.
                 If Not String.IsNullOrWhiteSpace(r) Then
-                    Dim i2 As Integer = 0
+                    Dim ColIndex As Integer = 0
                     Dim Row As System.Data.DataRow = DT.NewRow
                     For Each s As String In r.Split(CChar(ColDel))
                         Dim s2 As String = s.Trim
@@ -248,8 +248,8 @@ Public Class Data
                             s2 = s2.Remove(0, 1)
                             s2 = s2.Remove(s2.Length - 1, 1)
                         End If
-                        Row(i2) = s2
-                        i2 += 1
+                        Row(ColIndex) = s2
+                        ColIndex += 1
                     Next
 
                     DT.Rows.Add(Row)

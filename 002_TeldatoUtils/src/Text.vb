@@ -85,25 +85,25 @@ Public Class Text
     End Function
 
     Public Shared Function MergeTextArray(Value() As String, Delimeter As String) As String
-        Dim a As String = String.Empty
+        Dim Merged As String = String.Empty
 
         If Value Is Nothing Then Return String.Empty
         If Value.Count = 0 Then Return String.Empty
 
 
-        For Each aa In Value
+        For Each Entry In Value
             ' Empty and Nothing entries are skipped, so {"a", "", "b"} with ";" gives "a;b"
             ' without a doubled delimiter.
-            If Not String.IsNullOrEmpty(aa) Then
-                If Not String.IsNullOrEmpty(a) Then
-                    a &= Delimeter
+            If Not String.IsNullOrEmpty(Entry) Then
+                If Not String.IsNullOrEmpty(Merged) Then
+                    Merged &= Delimeter
                 End If
 
-                a &= aa
+                Merged &= Entry
             End If
         Next
 
-        Return a
+        Return Merged
     End Function
 
 #Region "RTF Functions"

@@ -33,9 +33,9 @@ Public Class dlg_NumPad
             Case ctrl_NumPad.ButtonType.Delete
                 ' Delete removes the last character. With nothing entered it instead closes a
                 ' dialog shown with ShowDialog, as Cancel.
-                Dim i As String = TextEdit1.EditValue
-                If Not String.IsNullOrWhiteSpace(i) Then
-                    TextEdit1.EditValue = i.Remove(i.Length - 1, 1)
+                Dim CurrentText As String = TextEdit1.EditValue
+                If Not String.IsNullOrWhiteSpace(CurrentText) Then
+                    TextEdit1.EditValue = CurrentText.Remove(CurrentText.Length - 1, 1)
                 Else
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
@@ -45,16 +45,16 @@ Public Class dlg_NumPad
             Case ctrl_NumPad.ButtonType.Cancel
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Case ctrl_NumPad.ButtonType.Minus
-                Dim i As String = TextEdit1.EditValue
+                Dim CurrentText As String = TextEdit1.EditValue
 
                 ' An empty field takes a lone "-" so the sign can be typed first. Otherwise the
                 ' leading minus is toggled, for example "12" becomes "-12" and back.
-                If String.IsNullOrWhiteSpace(i) Then
+                If String.IsNullOrWhiteSpace(CurrentText) Then
                     TextEdit1.EditValue = "-"
-                ElseIf i.StartsWith("-") Then
-                    TextEdit1.EditValue = i.Remove(0, 1)
+                ElseIf CurrentText.StartsWith("-") Then
+                    TextEdit1.EditValue = CurrentText.Remove(0, 1)
                 Else
-                    TextEdit1.EditValue = "-" & i
+                    TextEdit1.EditValue = "-" & CurrentText
                 End If
         End Select
     End Sub
